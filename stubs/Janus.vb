@@ -375,37 +375,62 @@ Namespace Janus.Windows.GridEX.EditControls
 
     ''' <summary>A text box; with the Ellipsis style a "..." button at its right raises ButtonClick.</summary>
     Public Class EditBox
-        Inherits TextBox
+        Inherits UserControl
 
-        Private _buttonStyle As EditButtonStyle
-        Private ReadOnly ellipsisButton As New Button With {.Text = "...", .Dock = DockStyle.Right, .Width = 22, .Visible = False}
+        Private ReadOnly textBox As New TextBox With {.Dock = DockStyle.Fill}
+        Private ReadOnly ellipsisButton As New Button With {.Text = "...", .Dock = DockStyle.Right, .Width = 30, .Visible = False}
 
         Public Event ButtonClick(ByVal sender As Object, ByVal e As EventArgs)
 
         Public Sub New()
+            Controls.Add(textBox)
             Controls.Add(ellipsisButton)
+            AddHandler textBox.KeyUp, Sub(sender, e) OnKeyUp(e)
             AddHandler ellipsisButton.Click, Sub() RaiseEvent ButtonClick(Me, EventArgs.Empty)
         End Sub
 
-        Public Property AutoScrollMargin As Size
-        Public Property AutoScrollMinSize As Size
+        Public Overrides Property Text As String
+            Get
+                Return textBox.Text
+            End Get
+            Set(ByVal value As String)
+                textBox.Text = value
+            End Set
+        End Property
+
+        Public Property SelectionStart As Integer
+            Get
+                Return textBox.SelectionStart
+            End Get
+            Set(ByVal value As Integer)
+                textBox.SelectionStart = value
+            End Set
+        End Property
+
+        Public Property PasswordChar As Char
+            Get
+                Return textBox.PasswordChar
+            End Get
+            Set(ByVal value As Char)
+                textBox.PasswordChar = value
+            End Set
+        End Property
 
         Public Property ButtonStyle As EditButtonStyle
             Get
-                Return _buttonStyle
+                Return If(ellipsisButton.Visible, EditButtonStyle.Ellipsis, EditButtonStyle.NoButton)
             End Get
             Set(ByVal value As EditButtonStyle)
-                _buttonStyle = value
-                ellipsisButton.Visible = value = EditButtonStyle.Ellipsis
+                ellipsisButton.Visible = (value = EditButtonStyle.Ellipsis)
             End Set
         End Property
 
         Public Property TextAlignment As Janus.Windows.GridEX.TextAlignment
             Get
-                Return If(TextAlign = HorizontalAlignment.Right, Janus.Windows.GridEX.TextAlignment.Far, Janus.Windows.GridEX.TextAlignment.Near)
+                Return If(textBox.TextAlign = HorizontalAlignment.Right, Janus.Windows.GridEX.TextAlignment.Far, Janus.Windows.GridEX.TextAlignment.Near)
             End Get
             Set(ByVal value As Janus.Windows.GridEX.TextAlignment)
-                TextAlign = If(value = Janus.Windows.GridEX.TextAlignment.Far, HorizontalAlignment.Right, HorizontalAlignment.Left)
+                textBox.TextAlign = If(value = Janus.Windows.GridEX.TextAlignment.Far, HorizontalAlignment.Right, HorizontalAlignment.Left)
             End Set
         End Property
     End Class

@@ -35,11 +35,19 @@ Public Class BackupTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub CancelAbortsTheTransferAndStartAgainResetsTheWindow()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub CancelOrCloseAbortsTheTransferAndStartAgainResetsTheWindow(ByVal closeWindow As Boolean)
         Using form As frmMain = LogIn("demo@example.com", "demo123")
-            AddHandler form.lblCurrentFile_FullName.TextChanged, Sub() form.UiButtonCancel.PerformClick()
+            Dim abort As EventHandler = Nothing
+            abort = Sub()
+                        RemoveHandler form.lblCurrentFile_FullName.TextChanged, abort
+                        If closeWindow Then form.Close() Else form.UiButtonCancel.PerformClick()
+                    End Sub
+            AddHandler form.lblCurrentFile_FullName.TextChanged, abort
             Dim folder As String = BackUp(form, compress:=True)
+            Assert.True(form.Visible)
             Assert.Equal("Backup aborted!", form.lblStatus.Text)
             Assert.Contains("Backup aborted!", File.ReadAllText(Path.Combine(folder, DateFolder & ".txt")))
             Assert.False(File.Exists(Path.Combine(folder, DateFolder & ".zip")))
@@ -49,6 +57,16 @@ Public Class BackupTests
             Assert.Equal(0, form.UiProgressBarAllFiles.Value)
             Assert.True(form.UiButtonCancel.Enabled)
         End Using
+    End Sub
+
+    <Theory>
+    <InlineData(0, "0.00 Bytes")>
+    <InlineData(1023, "1023 Bytes")>
+    <InlineData(1024, "1.00 KB")>
+    <InlineData(12.34 * 1024, "12.3 KB")>
+    <InlineData(5.5 * 1024 * 1024 * 1024, "5.50 GB")>
+    Public Sub Numeric2BytesPicksTheLargestSuffixAndAboutThreeDigits(ByVal bytes As Double, ByVal expected As String)
+        Assert.Equal(expected, Numeric2Bytes(bytes))
     End Sub
 
 End Class

@@ -8,6 +8,11 @@ Friend Module FormDriver
 
     ''' <summary>Answers the next modal dialog with answer; the returned list then holds the texts it showed.</summary>
     Function AnswerNextDialog(ByVal answer As DialogResult) As List(Of String)
+        Return OnNextDialog(Sub(dialog) dialog.DialogResult = answer)
+    End Function
+
+    ''' <summary>Hands the next modal dialog to handle; the returned list then holds the texts it showed.</summary>
+    Function OnNextDialog(ByVal handle As Action(Of Form)) As List(Of String)
         Dim texts As New List(Of String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
@@ -15,22 +20,20 @@ Friend Module FormDriver
                 Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
                 If dialog Is Nothing Then Return
                 timer.Stop()
-                CollectTexts(dialog, texts)
+                texts.AddRange(FindControls(dialog).Select(Function(c) c.Text))
                 ' Mono's message box draws its text itself and keeps it in msgbox_text.
                 Dim message As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 If message IsNot Nothing Then texts.Add(CStr(message.GetValue(dialog)))
-                dialog.DialogResult = answer
+                handle(dialog)
             End Sub
         timer.Start()
         Return texts
     End Function
 
-    Private Sub CollectTexts(ByVal control As Control, ByVal texts As List(Of String))
-        texts.Add(control.Text)
-        For Each child As Control In control.Controls
-            CollectTexts(child, texts)
-        Next
-    End Sub
+    ''' <summary>The control and all the controls inside it.</summary>
+    Function FindControls(ByVal control As Control) As IEnumerable(Of Control)
+        Return {control}.Concat(control.Controls.Cast(Of Control)().SelectMany(AddressOf FindControls))
+    End Function
 
     ''' <summary>Writes user.nfo as the program does, one encrypted line for each value.</summary>
     Sub WriteUserFile(ByVal ParamArray values As String())

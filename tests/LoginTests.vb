@@ -14,8 +14,6 @@ Public Class LoginTests
                 Dim lines As String() = File.ReadAllLines(UserFile).Select(Function(l) Decrypt_String(Convert.FromBase64String(l))).ToArray()
                 Assert.Equal({"True", "demo@example.com", "demo123"}, lines)
             End If
-            form.UiButtonBack.PerformClick()
-            Assert.True(form.UiTab1.TabPages("welcome").Selected)
         End Using
         File.Delete(UserFile)
     End Sub
@@ -45,6 +43,23 @@ Public Class LoginTests
         Finally
             Net.WebRequest.DefaultWebProxy = proxy
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub EllipsisPutsTheChosenFolderInTheBoxAndBackReturnsToWelcome()
+        Using form As frmMain = LogIn("demo@example.com", "demo123")
+            Dim shown As List(Of String) = OnNextDialog(
+                Sub(dialog)
+                    Dim tree As TreeView = FindControls(dialog).OfType(Of TreeView)().Single()
+                    tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Personal")
+                    dialog.AcceptButton.PerformClick()
+                End Sub)
+            form.EditBoxDestinationFolder.Controls.OfType(Of Button)().Single().PerformClick()
+            Assert.Contains("Choose a location for your back-up.", shown)
+            Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), form.EditBoxDestinationFolder.Text)
+            form.UiButtonBack.PerformClick()
+            Assert.True(form.UiTab1.TabPages("welcome").Selected)
+        End Using
     End Sub
 
 End Class
