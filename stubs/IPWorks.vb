@@ -1,7 +1,6 @@
 ' Stand-in for the nsoftware IPWorks Http component, which no registry serves. It fetches over
 ' System.Net (HttpWebRequest honours the http_proxy environment variable under Mono) and has only
 ' the members the program calls.
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Net

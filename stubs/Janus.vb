@@ -1,7 +1,6 @@
 ' Stand-in for the Janus UI controls (Janus.Windows.UI, Janus.Windows.EditControls,
 ' Janus.Windows.GridEX.EditControls), which no registry serves. Each class is a plain Windows
 ' Forms control with only the members the program calls.
-Imports System.Collections.Generic
 Imports System.ComponentModel
 
 Namespace Janus.Windows.UI

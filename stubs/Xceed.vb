@@ -1,7 +1,6 @@
 ' Stand-in for the Xceed FTP, Zip and FileSystem libraries, which no registry serves: an FTP client
 ' over a socket and ZIP writing over System.IO.Compression, with only the members the program calls.
 ' Licenser.LicenseKey only holds the key the program sets; nothing checks it.
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Net.Sockets
