@@ -100,7 +100,7 @@ Namespace nsoftware.IPWorks
                     Case WebExceptionStatus.ProtocolError
                         code = CInt(CType(ex.Response, HttpWebResponse).StatusCode)
                 End Select
-                Throw New IPWorksException(code, ex.Message)
+                Throw New IPWorksException(code, If(ex.InnerException, ex).Message)
             End Try
         End Sub
     End Class

@@ -377,7 +377,7 @@ Namespace Janus.Windows.GridEX.EditControls
         Inherits UserControl
 
         Private ReadOnly textBox As New TextBox With {.Dock = DockStyle.Fill}
-        Private ReadOnly ellipsisButton As New Button With {.Text = "...", .Dock = DockStyle.Right, .Width = 30, .Visible = False}
+        Private ReadOnly ellipsisButton As New Button With {.Text = "...", .Font = New Font(FontFamily.GenericSansSerif, 6.0F), .Dock = DockStyle.Right, .Width = 30, .Visible = False}
 
         Public Event ButtonClick(ByVal sender As Object, ByVal e As EventArgs)
 
