@@ -30,16 +30,17 @@ Public Class WindowTests
             Assert.Equal(7, items.Count)
             Assert.IsType(Of ToolStripSeparator)(items(1))
             items.First(Function(i) i.Text = "&Contact us").PerformClick()
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {New KeyEventArgs(Keys.F1)})
             form.UiButtonHelp.PerformClick()
             Dim about As List(Of String) = AnswerNextDialog(DialogResult.OK)
             form.UiContextMenu1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text.StartsWith("&About")).PerformClick()
             Assert.Contains("For more information please visit our website...", about)
         End Using
         For i As Integer = 1 To 50
-            If File.Exists(opened) Then Exit For
+            If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = 2 Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal("http://www.brightline.example/brightline_contact.php", File.ReadAllText(opened).Trim())
+        Assert.Equal({"http://talviralive.brightline.example/talviralive_backup_help.php", "http://www.brightline.example/brightline_contact.php"}, File.ReadAllLines(opened).OrderBy(Function(l) l))
     End Sub
 
 End Class
