@@ -119,9 +119,10 @@ Partial Public Class frmMain
         UiTab1.ShowTabs = False
 
         If IO.File.Exists(FILE_NAME) Then
+            Dim sr As StreamReader = Nothing
             Try
                 Dim line As String
-                Dim sr As New StreamReader(FILE_NAME)
+                sr = New StreamReader(FILE_NAME)
 
                 Dim x As Integer = 0
                 Do
@@ -138,6 +139,7 @@ Partial Public Class frmMain
                 sr.Close()
                 sr = Nothing
             Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
                 Console.WriteLine("The file could not be read:")
                 Console.WriteLine(ex.Message)
             End Try
@@ -150,7 +152,7 @@ Partial Public Class frmMain
     Private Sub UiButtonWelcomeStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonWelcomeStart.Click
         lblStatus.Text = "Checking TalviRa Live login details..."
 
-        If EditBoxUserName.Text.Length = 0 And EditBoxPassword.Text.Length = 0 Then
+        If EditBoxUserName.Text.Length = 0 Or EditBoxPassword.Text.Length = 0 Then
             MsgBox("Please provide your TalviRa Live user name and password.", MsgBoxStyle.Information, Application_Name)
         Else
 
@@ -250,6 +252,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub UiButtonStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonStart.Click
+        If EditBoxDestinationFolder.Text.Length = 0 Then
+            MsgBox("Please provide a back-up destination.", MsgBoxStyle.Information, Application_Name)
+            Exit Sub
+        End If
+
         If EditBoxDestinationFolder.Text.Substring(EditBoxDestinationFolder.Text.Length - 1, 1) <> "\" Then
             EditBoxDestinationFolder.Text = EditBoxDestinationFolder.Text & "\"
         End If
@@ -332,44 +339,44 @@ Partial Public Class frmMain
         lblStatus.Text = "Connecting to remote server..."
 
         BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-        ar = client.BeginConnect(connect_host, Nothing, Nothing)
-
-        While ar.IsCompleted = False
-            Application.DoEvents()
-        End While
-        client.EndConnect(ar)
-        lblStatus.Text = "Connected!"
-
-        BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-        lblStatus.Text = "Logging into remote server..."
-
-        BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-        ar = client.BeginLogin(connect_user, connect_password, Nothing, Nothing)
-
-        While ar.IsCompleted = False
-            Application.DoEvents()
-        End While
-
-        client.EndLogin(ar)
-        lblStatus.Text = "Logged-in!"
-
-        BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-
-        client.ChangeCurrentFolder(ftp_locationftp)
-
-        AddHandler UiButtonCancel.Click, AddressOf OnAbortClick
-
-        lblStatus.Text = "Please wait while receiving files..."
-
-        BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-
-        ar = client.BeginReceiveMultipleFiles(ftp_file, destination, overwrite, recursive, Nothing, Nothing)
-
-        While ar.IsCompleted = False
-            Application.DoEvents()
-        End While
-
         Try
+            ar = client.BeginConnect(connect_host, Nothing, Nothing)
+
+            While ar.IsCompleted = False
+                Application.DoEvents()
+            End While
+            client.EndConnect(ar)
+            lblStatus.Text = "Connected!"
+
+            BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
+            lblStatus.Text = "Logging into remote server..."
+
+            BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
+            ar = client.BeginLogin(connect_user, connect_password, Nothing, Nothing)
+
+            While ar.IsCompleted = False
+                Application.DoEvents()
+            End While
+
+            client.EndLogin(ar)
+            lblStatus.Text = "Logged-in!"
+
+            BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
+
+            client.ChangeCurrentFolder(ftp_locationftp)
+
+            AddHandler UiButtonCancel.Click, AddressOf OnAbortClick
+
+            lblStatus.Text = "Please wait while receiving files..."
+
+            BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
+
+            ar = client.BeginReceiveMultipleFiles(ftp_file, destination, overwrite, recursive, Nothing, Nothing)
+
+            While ar.IsCompleted = False
+                Application.DoEvents()
+            End While
+
             client.EndReceiveMultipleFiles(ar)
             Backup_Completed = True
 
@@ -378,6 +385,12 @@ Partial Public Class frmMain
             BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
         Catch ex As FtpAbortException
             Console.WriteLine("The file transfer was aborted by the user.")
+            Backup_Aborted = True
+        Catch ex As Exception
+            lblStatus.Text = "Error: " & ex.Message
+
+            BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
+            MsgBox(lblStatus.Text, MsgBoxStyle.Exclamation, Application_Name)
             Backup_Aborted = True
         End Try
 

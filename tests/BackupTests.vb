@@ -59,6 +59,36 @@ Public Class BackupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EmptyDestinationAsksForOneAndStaysOnTheDestinationPage()
+        Using form As frmMain = LogIn("demo@example.com", "demo123")
+            form.EditBoxDestinationFolder.Text = ""
+            Dim shown As List(Of String) = AnswerNextDialog(DialogResult.OK)
+            form.UiButtonStart.PerformClick()
+            Assert.Contains("Please provide a back-up destination.", shown)
+            Assert.True(form.UiTab1.TabPages("destination").Selected)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RejectedFtpLoginShowsTheReplyAndEndsAsAnAbortedBackup()
+        Using form As frmMain = LogIn("ftpchanged@example.com", "ftpchanged123")
+            Dim destination As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+            form.EditBoxDestinationFolder.Text = destination
+            Dim aborted As List(Of String) = Nothing
+            Dim rejected As List(Of String) = OnNextDialog(
+                Sub(dialog)
+                    dialog.DialogResult = DialogResult.OK
+                    aborted = AnswerNextDialog(DialogResult.No)
+                End Sub)
+            form.UiButtonStart.PerformClick()
+            Assert.Contains(rejected, Function(text) text.StartsWith("Error: 530"))
+            Assert.Contains(aborted, Function(text) text.StartsWith("Backup aborted."))
+            Assert.Contains("Error: 530", File.ReadAllText(Path.Combine(destination, DateFolder, DateFolder & ".txt")))
+            Assert.True(form.UiButtonStartAgain.Visible)
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(0, "0.00 Bytes")>
     <InlineData(1023, "1023 Bytes")>

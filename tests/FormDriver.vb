@@ -17,7 +17,7 @@ Friend Module FormDriver
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.DialogResult = DialogResult.None)
                 If dialog Is Nothing Then Return
                 timer.Stop()
                 texts.AddRange(FindControls(dialog).Select(Function(c) c.Text))
