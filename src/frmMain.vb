@@ -204,8 +204,8 @@ Partial Public Class frmMain
                     End If
 
                     sw.WriteLine(Convert.ToBase64String(Encrypt_String(UiCheckBoxRememberLoginDetails.Checked.ToString)))
-                    sw.WriteLine(Convert.ToBase64String(Encrypt_String(EditBoxUserName.Text.ToString)))
-                    sw.WriteLine(Convert.ToBase64String(Encrypt_String(EditBoxPassword.Text.ToString)))
+                    sw.WriteLine(Convert.ToBase64String(Encrypt_String(EditBoxUserName.Text)))
+                    sw.WriteLine(Convert.ToBase64String(Encrypt_String(EditBoxPassword.Text)))
 
                     sw.Close()
                     sw = Nothing
@@ -438,8 +438,8 @@ Partial Public Class frmMain
                 Dim qSplittedTransferred As String() = qTransferred.Split(New Char() {"/"c})
 
                 BackupLog = BackupLog & "--------------------------------------------------------------------------" & vbNewLine
-                BackupLog = BackupLog & "Total Files Transferred: " & qSplittedFilesTransferred(0).ToString & vbNewLine
-                BackupLog = BackupLog & "Total Bytes Transferred: " & qSplittedTransferred(0).ToString & vbNewLine
+                BackupLog = BackupLog & "Total Files Transferred: " & qSplittedFilesTransferred(0) & vbNewLine
+                BackupLog = BackupLog & "Total Bytes Transferred: " & qSplittedTransferred(0) & vbNewLine
             End If
 
             BackupLog = BackupLog & "==========================================================================" & vbNewLine
@@ -525,8 +525,8 @@ Partial Public Class frmMain
                 Dim qSplittedTransferred As String() = qTransferred.Split(New Char() {"/"c})
 
                 BackupLog = BackupLog & "--------------------------------------------------------------------------" & vbNewLine
-                BackupLog = BackupLog & "Total Files Transferred: " & qSplittedFilesTransferred(0).ToString & vbNewLine
-                BackupLog = BackupLog & "Total Bytes Transferred: " & qSplittedTransferred(0).ToString & vbNewLine
+                BackupLog = BackupLog & "Total Files Transferred: " & qSplittedFilesTransferred(0) & vbNewLine
+                BackupLog = BackupLog & "Total Bytes Transferred: " & qSplittedTransferred(0) & vbNewLine
             End If
 
             BackupLog = BackupLog & "==========================================================================" & vbNewLine

@@ -32,9 +32,6 @@ Module modfx_general
         suffixArray(7) = "ZB"
         suffixArray(8) = "YB"
 
-        '' ** Convert the byte'ish input to double for accuracy.
-        b = CDbl(b)
-
         ' Scans from the largest suffix down so the first power of 1024 not above b wins. n = 0
         ' catches values below 1, including zero and negatives. E.g. 1536 gives 1.5, shown as
         ' "1.50 KB".

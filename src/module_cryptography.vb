@@ -36,7 +36,7 @@ Module module_cryptography
         Dim s As String = ""
 
         For Each o As Byte In b
-            s = s & Hex(o).ToString & "-"
+            s = s & Hex(o) & "-"
         Next
 
 
