@@ -37,7 +37,6 @@ Public Class Class_Cryptograpy
     ''' <remarks>This function uses Triple DES transformation algorithm.</remarks> 
     Function Decrypt(ByVal inputInBytes As Byte()) As String
         ' Turn the input into a stream
-        Dim Encoder As New System.Text.UTF8Encoding
         Dim des As New TripleDESCryptoServiceProvider
         Dim desdencrypt As ICryptoTransform = des.CreateDecryptor(key, iv)
         Dim ms As New MemoryStream

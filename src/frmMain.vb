@@ -172,12 +172,10 @@ Partial Public Class frmMain
                 Http1.Get("http://talviralive.brightline.example/talviralive_vb_backup_get_login_details.php?user_name=" & Uri.EscapeDataString(EditBoxUserName.Text) & "&user_password=" & Uri.EscapeDataString(EditBoxPassword.Text))
                 Cursor.Current = Cursors.Arrow
             Catch ex As nsoftware.IPWorks.IPWorksException
-                Dim iex As nsoftware.IPWorks.IPWorksException = ex
-
-                If iex.Code = 11004 Then
+                If ex.Code = 11004 Then
                     MsgBox("Please check your internet connection and try again.", MsgBoxStyle.Exclamation, Application_Name)
                 Else
-                    MsgBox("Error: " & iex.Message, MsgBoxStyle.Exclamation, Application_Name)
+                    MsgBox("Error: " & ex.Message, MsgBoxStyle.Exclamation, Application_Name)
                 End If
                 Exit Sub
             Finally
@@ -282,8 +280,7 @@ Partial Public Class frmMain
             UiCheckBoxZip.Enabled = True
         Else
             Try
-                Dim di2 As New DirectoryInfo(EditBoxDestinationFolder.Text)
-                di2.Create()
+                di.Create()
                 UiButtonHelp2.TabStop = True
                 UiButtonBack.TabStop = True
                 EditBoxDestinationFolder.Enabled = True
@@ -321,14 +318,9 @@ Partial Public Class frmMain
         AddHandler client.CommandSent, AddressOf Me.command_sent
 
         Dim ar As IAsyncResult
-        Dim connect_host, connect_user, connect_password As String
         Dim ftp_file, ftp_locationftp As String
         Dim overwrite, recursive As Boolean
 
-
-        connect_host = ftp_host
-        connect_user = ftp_user
-        connect_password = ftp_password
 
         ftp_file = ""
         ftp_locationftp = "public_html"
@@ -340,7 +332,7 @@ Partial Public Class frmMain
 
         BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
         Try
-            ar = client.BeginConnect(connect_host, Nothing, Nothing)
+            ar = client.BeginConnect(ftp_host, Nothing, Nothing)
 
             While ar.IsCompleted = False
                 Application.DoEvents()
@@ -352,7 +344,7 @@ Partial Public Class frmMain
             lblStatus.Text = "Logging into remote server..."
 
             BackupLog = BackupLog & System.DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss tt") & " > " & lblStatus.Text & vbNewLine
-            ar = client.BeginLogin(connect_user, connect_password, Nothing, Nothing)
+            ar = client.BeginLogin(ftp_user, ftp_password, Nothing, Nothing)
 
             While ar.IsCompleted = False
                 Application.DoEvents()
@@ -561,8 +553,7 @@ Partial Public Class frmMain
         Dim di As New DirectoryInfo(EditBoxDestinationFolder.Text & DateFolder & "\")
 
         If Not di.Exists Then
-            Dim di2 As New DirectoryInfo(EditBoxDestinationFolder.Text & DateFolder & "\")
-            di2.Create()
+            di.Create()
         End If
 
         Dim sw As StreamWriter

@@ -49,7 +49,6 @@ Module module_cryptography
     Function convert_string_to_bytearray(ByVal text As String) As Byte()
         '10-200-34-11-255-122-121-4-23
 
-        Dim ua As Int32
         Dim s() As String = Split(text, "-")
 
 
