@@ -226,9 +226,9 @@ Partial Public Class frmMain
                 DateFolder = (ftp_host & " " & Date.Today.ToString("yyyy-MM-dd"))
 
                 If MyDocumentsFolder.Substring(MyDocumentsFolder.Length - 1, 1) <> "\" Then
-                    EditBoxDestinationFolder.Text = MyDocumentsFolder & Chr(92) & "My Website Backups" & Chr(92)
+                    EditBoxDestinationFolder.Text = MyDocumentsFolder & "\My Website Backups\"
                 Else
-                    EditBoxDestinationFolder.Text = MyDocumentsFolder & "My Website Backups" & Chr(92)
+                    EditBoxDestinationFolder.Text = MyDocumentsFolder & "My Website Backups\"
                 End If
 
                 EditBoxDestinationFolder.SelectionStart = EditBoxDestinationFolder.Text.Length
@@ -614,13 +614,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub EditBoxUserName_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles EditBoxUserName.KeyUp
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             UiButtonWelcomeStart.PerformClick()
         End If
     End Sub
 
     Private Sub EditBoxPassword_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles EditBoxPassword.KeyUp
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             UiButtonWelcomeStart.PerformClick()
         End If
     End Sub
