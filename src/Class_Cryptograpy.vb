@@ -38,10 +38,10 @@ Public Class Class_Cryptograpy
     Function Decrypt(ByVal inputInBytes As Byte()) As String
         ' Turn the input into a stream
         Dim des As New TripleDESCryptoServiceProvider
-        Dim desdencrypt As ICryptoTransform = des.CreateDecryptor(key, iv)
+        Dim desdecrypt As ICryptoTransform = des.CreateDecryptor(key, iv)
         Dim ms As New MemoryStream
         Dim decryptedBytes As Byte()
-        Dim cs As New CryptoStream(ms, desdencrypt, CryptoStreamMode.Write)
+        Dim cs As New CryptoStream(ms, desdecrypt, CryptoStreamMode.Write)
         cs.Write(inputInBytes, 0, inputInBytes.Length)
         cs.FlushFinalBlock()
 
